@@ -8,10 +8,11 @@ Public Class DeltaZ
             Exit Sub
         End If
 
-        ' A datum of 0 is the construct layout, which also needs the concrete height.
+        ' A datum of 0 is the construct layout, which also needs the concrete height. That form is
+        ' not modal: Export.Compute_For_Export closes it and this dialog together.
         Export.datum = DeltaZValue
         If Export.datum = 0 Then
-            Lean_Conceret_Form.ShowDialog()
+            Lean_Conceret_Form.Show()
         Else
             Call Export.Compute_For_Export()
         End If

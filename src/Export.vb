@@ -121,6 +121,8 @@ Module Export
 
             Next
 
+            SurfaceRoad = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 1) / Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 2) * Math.Abs(datum)
+            SplayRoad = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 10) / Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 9) * Math.Abs(datum)
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 0) = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 0) '_Megr_Sta 
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 7) = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 12) '_Megr_Sta 
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 13) '_Megr_Sta 

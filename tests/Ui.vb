@@ -35,7 +35,7 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Runs action and hands each modal dialog it opens, newest first, to the next answer. A dialog
+    ''' Runs action and hands each form it opens, newest first, to the next answer. A dialog
     ''' that no answer is left for is pressed and counted in Unexpected.
     ''' </summary>
     Friend Sub Answer(action As Action, ParamArray answers() As Action(Of Form))
@@ -64,10 +64,12 @@ Friend Module Ui
         Dim Mine As Timer = Watcher
         AddHandler Mine.Tick,
             Sub()
-                Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not Seen.Contains(f))
+                Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso Not Seen.Contains(f))
                 If Dialog Is Nothing Then Return
                 Mine.Dispose()
                 Seen.Add(Dialog)
+                ' A dialog that was closed may be shown again, as Mono's file dialogs are.
+                AddHandler Dialog.VisibleChanged, Sub() If Not Dialog.Visible Then Seen.Remove(Dialog)
                 Dim Reply As Action(Of Form) = AddressOf Press
                 If Pending.Count > 0 Then Reply = Pending.Dequeue() Else Unexpected += 1
                 Watch()
@@ -96,6 +98,14 @@ Friend Module Ui
     End Sub
 
     Friend ReadOnly Captions As New List(Of String)
+
+    ''' <summary>
+    ''' Types text into the dialog's TextBox1 and presses its accept button.
+    ''' </summary>
+    Friend Sub Enter(dialog As Form, text As String)
+        dialog.Controls("TextBox1").Text = text
+        Press(dialog)
+    End Sub
 
     Private Function FindOK(parent As Control) As Button
         For Each Child As Control In parent.Controls
