@@ -7,7 +7,8 @@ Public Class Plan
         Call DrawPlan.Draw_Plan()
     End Sub
 
-    Private Sub PictureBox1_MouseWheel(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseWheel
+    ' The wheel reaches the form from whichever of its controls has it.
+    Private Sub Plan_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
         If e.Delta > 0 Then DrawPlan.zoom *= 1.25 Else DrawPlan.zoom /= 1.25
         Call DrawPlan.Draw_Plan()
     End Sub

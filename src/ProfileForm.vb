@@ -7,7 +7,8 @@ Public Class ProfileForm
         Call DrawProfile.DrawLongProfile()
     End Sub
 
-    Private Sub PictureBox1_MouseWheel(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseWheel
+    ' The wheel reaches the form from whichever of its controls has it.
+    Private Sub ProfileForm_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
         If e.Delta > 0 Then DrawProfile.zoomProfile *= 1.25 Else DrawProfile.zoomProfile /= 1.25
         Call DrawProfile.DrawLongProfile()
     End Sub

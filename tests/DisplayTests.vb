@@ -41,11 +41,11 @@ Public Class DisplayTests
     ''' <summary>
     ''' The wheel up, a drag by (30, -10), the wheel down; state gives the view's zoom, pan X and pan Y.
     ''' </summary>
-    Private Shared Sub WheelAndDrag(box As PictureBox, state As Func(Of Single()))
+    Private Shared Sub WheelAndDrag(view As Form, box As PictureBox, state As Func(Of Single()))
         Dim Start As Single() = state()
         Dim Before As Integer() = Pixels(Shot(box))
 
-        Raise(box, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, 120))
+        Raise(view, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, 120))
         Assert.Equal({CSng(Start(0) * 1.25), Start(1), Start(2)}, state())
         Dim Zoomed As Integer() = Pixels(Shot(box))
         Assert.NotEqual(Before, Zoomed)
@@ -55,7 +55,7 @@ Public Class DisplayTests
         Assert.Equal({CSng(Start(0) * 1.25), Start(1) + 30, Start(2) - 10}, state())
         Assert.NotEqual(Zoomed, Pixels(Shot(box)))
 
-        Raise(box, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, -120))
+        Raise(view, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, -120))
         Assert.Equal(Start(0), state()(0))
     End Sub
 
@@ -64,7 +64,7 @@ Public Class DisplayTests
         Dim PlanView As Plan = Open(Of Plan)(Analyse().PlanToolStripMenuItem)
         PlanView.CheckBox1.Checked = True
 
-        WheelAndDrag(PlanView.PictureBox1, Function() {DrawPlan.zoom, DrawPlan.PanX, DrawPlan.PanY})
+        WheelAndDrag(PlanView, PlanView.PictureBox1, Function() {DrawPlan.zoom, DrawPlan.PanX, DrawPlan.PanY})
     End Sub
 
     <Fact>
@@ -72,7 +72,7 @@ Public Class DisplayTests
         Dim ProfileView As ProfileForm = Open(Of ProfileForm)(Analyse().ProfileToolStripMenuItem)
         ProfileView.CheckBox3.Checked = True
 
-        WheelAndDrag(ProfileView.PictureBox1, Function() {DrawProfile.zoomProfile, DrawProfile.PanXProfile, DrawProfile.PanYProfile})
+        WheelAndDrag(ProfileView, ProfileView.PictureBox1, Function() {DrawProfile.zoomProfile, DrawProfile.PanXProfile, DrawProfile.PanYProfile})
     End Sub
 
     <Fact>
