@@ -10,11 +10,6 @@ Public Class AnalysisTests
         Return columns.Select(Function(c) Math.Round(table(index, c), 4)).ToArray()
     End Function
 
-    Private Shared Sub Analyse()
-        LoadData()
-        RunAnalysis("25")
-    End Sub
-
     <Fact>
     Public Sub Run_AddsEveryMultipleOfTheIntervalAndEnablesDisplayAndExport()
         Dim Main As MainForm = LoadData()

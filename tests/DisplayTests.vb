@@ -4,12 +4,6 @@
 Public Class DisplayTests
     Inherits UiTest
 
-    Private Shared Function Analyse() As MainForm
-        Dim Main As MainForm = LoadData()
-        RunAnalysis("25")
-        Return Main
-    End Function
-
     ' Opens a display at the top left, where the test screen shows all of it, and lets its first
     ' paint pass.
     Private Shared Function Open(Of T As Form)(item As ToolStripMenuItem) As T

@@ -17,8 +17,7 @@ Public Class ExportTests
     End Function
 
     Private Shared Function Export(ParamArray answers() As Action(Of Form)) As MainForm
-        Dim Main As MainForm = LoadData()
-        RunAnalysis("25")
+        Dim Main As MainForm = Analyse()
         Answer(AddressOf Main.ExportToolStripMenuItem.PerformClick, answers)
         Return Main
     End Function

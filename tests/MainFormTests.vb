@@ -90,8 +90,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub FileNew_ClearsDataAndMenus_AndExitCloses()
-        Dim Main As MainForm = LoadData()
-        RunAnalysis("25")
+        Dim Main As MainForm = Analyse()
 
         Main.NewToolStripMenuItem.PerformClick()
 

@@ -146,6 +146,15 @@ Friend Module Ui
     End Function
 
     ''' <summary>
+    ''' Both loads, then Analyze > Run with an interval of 25.
+    ''' </summary>
+    Friend Function Analyse() As MainForm
+        Dim Main As MainForm = LoadData()
+        RunAnalysis("25")
+        Return Main
+    End Function
+
+    ''' <summary>
     ''' Analyze > Run, with the interval typed into IntervalForm.
     ''' </summary>
     Friend Sub RunAnalysis(text As String, ParamArray answers() As Action(Of Form))
