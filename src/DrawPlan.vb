@@ -9,8 +9,7 @@ Module DrawPlan
     ''' </summary>
     Public zoom As Single = 1
     ''' <summary>
-    ''' Pan values are pixel offsets added to the box centre. They also enter the transform a second
-    ''' time, multiplied by scale, so at scale 2 a PanX of 10 moves the drawing 10 + 20 = 30 px.
+    ''' Pan values are pixel offsets added to the box centre, so a PanX of 10 moves the drawing 10 px.
     ''' </summary>
     Public PanX As Single = 0
     Public PanY As Single = 0
@@ -109,26 +108,25 @@ Module DrawPlan
         For i As Integer = 0 To Number_of_kilometraj_and_intervals - 1
             XYA_value_in_Windows(i, 0) = Station_Coordinate(i, 0)
 
-            XYA_value_in_Windows(i, 1) = x0 + ((Station_Coordinate(i, 1) - xc) * scale) + ((x0 - Plan.PictureBox1.Width / 2) * scale)
-            ' Screen Y grows downward, so world Y is subtracted. The pan term keeps the sign of
-            ' PanY.
-            XYA_value_in_Windows(i, 2) = y0 - ((Station_Coordinate(i, 2) - yc) * scale) + ((y0 - Plan.PictureBox1.Height / 2) * scale)
+            XYA_value_in_Windows(i, 1) = x0 + ((Station_Coordinate(i, 1) - xc) * scale)
+            ' Screen Y grows downward, so world Y is subtracted.
+            XYA_value_in_Windows(i, 2) = y0 - ((Station_Coordinate(i, 2) - yc) * scale)
             XYA_value_in_Windows(i, 3) = Station_Coordinate(i, 3) * scale
 
-            XYA_value_in_Windows(i, 4) = x0 + ((Station_Coordinate(i, 4) - xc) * scale) + ((x0 - Plan.PictureBox1.Width / 2) * scale)
-            XYA_value_in_Windows(i, 5) = y0 - ((Station_Coordinate(i, 5) - yc) * scale) + ((y0 - Plan.PictureBox1.Height / 2) * scale)
+            XYA_value_in_Windows(i, 4) = x0 + ((Station_Coordinate(i, 4) - xc) * scale)
+            XYA_value_in_Windows(i, 5) = y0 - ((Station_Coordinate(i, 5) - yc) * scale)
             XYA_value_in_Windows(i, 6) = Station_Coordinate(i, 6) * scale
 
-            XYA_value_in_Windows(i, 7) = x0 + ((Station_Coordinate(i, 7) - xc) * scale) + ((x0 - Plan.PictureBox1.Width / 2) * scale)
-            XYA_value_in_Windows(i, 8) = y0 - ((Station_Coordinate(i, 8) - yc) * scale) + ((y0 - Plan.PictureBox1.Height / 2) * scale)
+            XYA_value_in_Windows(i, 7) = x0 + ((Station_Coordinate(i, 7) - xc) * scale)
+            XYA_value_in_Windows(i, 8) = y0 - ((Station_Coordinate(i, 8) - yc) * scale)
             XYA_value_in_Windows(i, 9) = Station_Coordinate(i, 9) * scale
 
-            XYA_value_in_Windows(i, 10) = x0 + ((Station_Coordinate(i, 10) - xc) * scale) + ((x0 - Plan.PictureBox1.Width / 2) * scale)
-            XYA_value_in_Windows(i, 11) = y0 - ((Station_Coordinate(i, 11) - yc) * scale) + ((y0 - Plan.PictureBox1.Height / 2) * scale)
+            XYA_value_in_Windows(i, 10) = x0 + ((Station_Coordinate(i, 10) - xc) * scale)
+            XYA_value_in_Windows(i, 11) = y0 - ((Station_Coordinate(i, 11) - yc) * scale)
             XYA_value_in_Windows(i, 12) = Station_Coordinate(i, 12) * scale
 
-            XYA_value_in_Windows(i, 13) = x0 + ((Station_Coordinate(i, 13) - xc) * scale) + ((x0 - Plan.PictureBox1.Width / 2) * scale)
-            XYA_value_in_Windows(i, 14) = y0 - ((Station_Coordinate(i, 14) - yc) * scale) + ((y0 - Plan.PictureBox1.Height / 2) * scale)
+            XYA_value_in_Windows(i, 13) = x0 + ((Station_Coordinate(i, 13) - xc) * scale)
+            XYA_value_in_Windows(i, 14) = y0 - ((Station_Coordinate(i, 14) - yc) * scale)
             XYA_value_in_Windows(i, 15) = Station_Coordinate(i, 15) * scale
 
         Next

@@ -78,11 +78,11 @@ Module DrawProfile
 
         ReDim Pointpro(Number_of_kilometraj_and_intervals, 6)
         For j As Integer = 0 To Number_of_kilometraj_and_intervals - 1
-            Pointpro(j, 0) = MidX + (Process.Station_Coordinate(j, 0) - MidStationX) * finalZoom + (MidX - ProfileForm.PictureBox1.Width / 2) * finalZoom
-            Pointpro(j, 1) = MidY - (Process.Station_Coordinate(j, 3) - MidElevationY) * finalZoomVertical + (MidY - ProfileForm.PictureBox1.Height / 2) * finalZoom
-            Pointpro(j, 2) = MidY - (Process.Station_Coordinate(j, 9) - MidElevationY) * finalZoomVertical + (MidY - ProfileForm.PictureBox1.Height / 2) * finalZoom
-            Pointpro(j, 3) = MidY - (Process.Station_Coordinate(j, 15) - MidElevationY) * finalZoomVertical + (MidY - ProfileForm.PictureBox1.Height / 2) * finalZoom
-            Pointpro(j, 4) = MidY - (MinElevationY - MidElevationY) * finalZoomVertical + (MidY - ProfileForm.PictureBox1.Height / 2) * finalZoom
+            Pointpro(j, 0) = MidX + (Process.Station_Coordinate(j, 0) - MidStationX) * finalZoom
+            Pointpro(j, 1) = MidY - (Process.Station_Coordinate(j, 3) - MidElevationY) * finalZoomVertical
+            Pointpro(j, 2) = MidY - (Process.Station_Coordinate(j, 9) - MidElevationY) * finalZoomVertical
+            Pointpro(j, 3) = MidY - (Process.Station_Coordinate(j, 15) - MidElevationY) * finalZoomVertical
+            Pointpro(j, 4) = MidY - (MinElevationY - MidElevationY) * finalZoomVertical
         Next
 
         For i As Integer = 0 To Number_of_kilometraj_and_intervals - 2

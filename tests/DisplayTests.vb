@@ -32,6 +32,10 @@ Public Class DisplayTests
         Assert.NotEqual(0, CountColour(Shot(ProfileView.PictureBox1), DrawProfile.PenRightProfile.Color))
     End Sub
 
+    Private Shared Function FirstDrawn(image As Bitmap, row As Integer, background As Color) As Integer
+        Return Enumerable.Range(0, image.Width).First(Function(x) image.GetPixel(x, row).ToArgb() <> background.ToArgb())
+    End Function
+
     ''' <summary>
     ''' The wheel up, a drag by (30, -10), the wheel down; state gives the view's zoom, pan X and pan Y.
     ''' </summary>
@@ -41,13 +45,16 @@ Public Class DisplayTests
 
         Raise(view, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, 120))
         Assert.Equal({CSng(Start(0) * 1.25), Start(1), Start(2)}, state())
-        Dim Zoomed As Integer() = Pixels(Shot(box))
-        Assert.NotEqual(Before, Zoomed)
+        Dim Zoomed As Bitmap = Shot(box)
+        Assert.NotEqual(Before, Pixels(Zoomed))
 
         Raise(box, "OnMouseDown", Mouse(MouseButtons.Left, 100, 100))
         Raise(box, "OnMouseUp", Mouse(MouseButtons.Left, 130, 90))
         Assert.Equal({CSng(Start(0) * 1.25), Start(1) + 30, Start(2) - 10}, state())
-        Assert.NotEqual(Zoomed, Pixels(Shot(box)))
+        ' The drawing moves as far as the mouse: what began at x on the middle row now begins on
+        ' the row 10 px higher, 30 px to the right.
+        Dim Row As Integer = box.Height \ 2
+        Assert.Equal(FirstDrawn(Zoomed, Row, box.BackColor) + 30, FirstDrawn(Shot(box), Row - 10, box.BackColor))
 
         Raise(view, "OnMouseWheel", Mouse(MouseButtons.None, 0, 0, -120))
         Assert.Equal(Start(0), state()(0))
