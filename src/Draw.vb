@@ -213,6 +213,7 @@ Module Draw
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2CrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 90)
+        gr.Dispose()
     End Sub
 
     ''' <summary>
@@ -383,6 +384,7 @@ Module Draw
                                                                Text2ResultCrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 90)
 
+        gr.Dispose()
     End Sub
 
 End Module

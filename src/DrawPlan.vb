@@ -174,5 +174,6 @@ Module DrawPlan
                                                             StationTextPlanBrush,
                                                             XYA_value_in_Windows(Number_of_kilometraj_and_intervals - 1, 7),
                                                             XYA_value_in_Windows(Number_of_kilometraj_and_intervals - 1, 8))
+        gr.Dispose()
     End Sub
 End Module

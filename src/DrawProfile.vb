@@ -37,18 +37,22 @@ Module DrawProfile
         For i As Integer = 0 To Number_of_kilometraj_and_intervals - 1
             If Process.Station_Coordinate(i, 3) > MaxElevationY Then
                 MaxElevationY = Process.Station_Coordinate(i, 3)
-            ElseIf Process.Station_Coordinate(i, 9) > MaxElevationY Then
+            End If
+            If Process.Station_Coordinate(i, 9) > MaxElevationY Then
                 MaxElevationY = Process.Station_Coordinate(i, 9)
-            ElseIf Process.Station_Coordinate(i, 15) > MaxElevationY Then
+            End If
+            If Process.Station_Coordinate(i, 15) > MaxElevationY Then
                 MaxElevationY = Process.Station_Coordinate(i, 15)
             End If
         Next
         For i As Integer = 0 To Number_of_kilometraj_and_intervals - 1
             If Process.Station_Coordinate(i, 3) < MinElevationY Then
                 MinElevationY = Process.Station_Coordinate(i, 3)
-            ElseIf Process.Station_Coordinate(i, 9) < MinElevationY Then
+            End If
+            If Process.Station_Coordinate(i, 9) < MinElevationY Then
                 MinElevationY = Process.Station_Coordinate(i, 9)
-            ElseIf Process.Station_Coordinate(i, 15) < MinElevationY Then
+            End If
+            If Process.Station_Coordinate(i, 15) < MinElevationY Then
                 MinElevationY = Process.Station_Coordinate(i, 15)
             End If
         Next
@@ -107,6 +111,7 @@ Module DrawProfile
 
         If ProfileForm.CheckBox3.Checked Then g.DrawString(Format(Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 9), "f").ToString & vbNewLine & "St= " & Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 0).ToString, New Font("Microsoft Sans Serif", 9), ElevationTextProfileBrush, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 2))
         g.DrawString(Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 0).ToString, New Font("Microsoft Sans Serif", 8), StationTextProfileBrush, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 4))
+        g.Dispose()
     End Sub
 
 End Module

@@ -10,10 +10,9 @@ Module Load
         LongProfileLoadState = False
         If MainForm.OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Dim fileReader As String = My.Computer.FileSystem.ReadAllText(MainForm.OpenFileDialog1.FileName)
-            ' Splitting on CR alone leaves the LF of a CRLF file at the start of each next line.
-            ' Val skips that LF, and a trailing LF-only piece has one item and is skipped as
-            ' blank.
-            Dim lines() As String = fileReader.Split(vbCr)
+            ' Splitting on CR and on LF reads CR LF and LF-only files alike. The empty piece
+            ' between a CR and its LF has one item and is skipped as blank.
+            Dim lines() As String = fileReader.Split(CChar(vbCr), CChar(vbLf))
             Dim Items() As String
             Dim i As Integer
             'найдём кол-во линий в файле
@@ -71,7 +70,7 @@ Module Load
         CrossSectionsLoadState = False
         If MainForm.OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Dim fileReader As String = My.Computer.FileSystem.ReadAllText(MainForm.OpenFileDialog1.FileName)
-            Dim lines() As String = fileReader.Split(vbCr)
+            Dim lines() As String = fileReader.Split(CChar(vbCr), CChar(vbLf))
             Dim Items() As String
             Dim i As Integer
             'найдём кол-во линий в файле

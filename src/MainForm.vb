@@ -296,6 +296,7 @@ Public Class MainForm
 
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Text brushes are replaced with new ones instead of being recoloured.
+            Draw.TextCrossSectionBrush.Dispose()
             Draw.TextCrossSectionBrush = New SolidBrush(ColorDialog1.Color)
             Draw_CrossSection()
         End If
@@ -305,6 +306,7 @@ Public Class MainForm
     Private Sub TextToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TextToolStripMenuItem.Click
 
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Draw.Text2CrossSectionBrush.Dispose()
             Draw.Text2CrossSectionBrush = New SolidBrush(ColorDialog1.Color)
             Draw_CrossSection()
         End If

@@ -139,6 +139,7 @@ Public Class ResultForm
     Private Sub PointTextToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PointTextToolStripMenuItem.Click
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
 
+            TextResultCrossSectionBrush.Dispose()
             TextResultCrossSectionBrush = New SolidBrush(ColorDialog1.Color)
 
             Draw_Result_CrossSection()
@@ -147,6 +148,7 @@ Public Class ResultForm
     Private Sub TextToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TextToolStripMenuItem.Click
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
 
+            Text2ResultCrossSectionBrush.Dispose()
             Text2ResultCrossSectionBrush = New SolidBrush(ColorDialog1.Color)
 
             Draw_Result_CrossSection()

@@ -198,8 +198,8 @@ Module process
 
         ' Counts stations from CH_Start to CH_End inclusive, e.g. (1175 - 1025) / 25 + 1 = 7. The
         ' Single result is rounded to the nearest Integer, which absorbs small Single error. When
-        ' the range holds no multiple of Interval above the first chainage, this is 0 or less and
-        ' the index Count_of_intervals - 1 below is out of range.
+        ' the range holds no multiple of Interval above the first chainage, this is 0 and no
+        ' station is added.
         Count_of_intervals = ((CH_End - CH_Start) / Interval) + 1
         ' The bound is an upper index, so there are Count_of_intervals + 1 elements. The last one
         ' stays 0 and is never read, because every loop stops at Count_of_intervals - 1.
@@ -212,7 +212,7 @@ Module process
         ' The last station is set to CH_End directly rather than by repeated Single addition, so
         ' it lands exactly on the multiple. With a single station this overwrites CH_Start, which
         ' then equals CH_End anyway.
-        HelperArray2(Count_of_intervals - 1) = CH_End
+        If Count_of_intervals > 0 Then HelperArray2(Count_of_intervals - 1) = CH_End
 
         ReDim Long_Cross_Summary_Sorted_and_Intervals(HelperArray.Count + Count_of_intervals - 1, 14)
 
@@ -319,8 +319,8 @@ Module process
         Dim Last_Long_Point As Integer = 0
         Dim Point_To_Be_Corrected As Integer = 0
         ' First pass. Rows flagged 1 or 4 have no cross columns, so columns 1-10 are interpolated
-        ' linearly between the latest earlier row flagged 2 or 3 and the next later one. Rows are
-        ' in chainage order, so Last_Long_Point always trails i0.
+        ' linearly between the latest earlier row flagged 2 or 3 and the next later one. Before the
+        ' first or past the last such row, the nearest one is held.
         For i0 As Integer = 0 To Number_of_kilometraj_and_intervals - 1
 
             If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 2 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 3 Then
@@ -329,6 +329,7 @@ Module process
             End If
             If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 4 Then
                 ' Here I got a H-Gradline Point and need to get the First Long after it 
+                Point_To_Be_Corrected = Last_Long_Point
                 For j0 As Integer = i0 + 1 To Number_of_kilometraj_and_intervals - 1
                     If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 2 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 3 Then
                         ' Here I got a longitudinal point and J0 Index would be a correct one 
@@ -336,14 +337,15 @@ Module process
                         Exit For
                     End If
                 Next
+                If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 11) = 4 Then Last_Long_Point = Point_To_Be_Corrected
                 Dim DX, DL, Lc As Double
                 DX = Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Point_To_Be_Corrected, 0) - Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 0)
                 ' Here I can create 3 resulting length for X, Y and Z 
                 DL = Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 0) - Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 0)
                 ' Lc is the fraction of the way between the two bracketing rows. With rows at 1000
                 ' and 1040 and this row at 1025: DX = 40, DL = 25, Lc = 0.625, so a column going
-                ' from 3.0 to 3.4 becomes 3.25.
-                Lc = DL / DX
+                ' from 3.0 to 3.4 becomes 3.25. A held row has DX = 0 and takes its values.
+                Lc = If(DX = 0, 0, DL / DX)
                 Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 1) =
                 Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 1) +
                  (Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Point_To_Be_Corrected, 1) - Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 1)) * Lc
@@ -380,7 +382,8 @@ Module process
         Dim Angle_Delta_Y, Angle_Delta_X, Parametric_Angle, Azimuth As Double
 
         ' Second pass with the roles swapped. Rows flagged 1 or 3 carry X, Y, Z in columns 12-14,
-        ' and rows flagged 2 or 4 get those values from the bracketing pair.
+        ' and rows flagged 2 or 4 get those values from the bracketing pair. Before the first or
+        ' past the last row flagged 1 or 3, the line through the two nearest ones is extended.
         For i0 As Integer = 0 To Number_of_kilometraj_and_intervals - 1
 
             If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 3 Then
@@ -392,6 +395,7 @@ Module process
             If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 2 Or
             Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(i0, 11) = 4 Then
                 ' Here I got a H-Gradline Point and need to get the First Long after it 
+                Point_To_Be_Corrected = i0
                 For j0 As Integer = i0 + 1 To Number_of_kilometraj_and_intervals - 1
                     If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 3 Then
                         ' Here I got a longitudinal point and j0 Index would be a correct one 
@@ -399,6 +403,23 @@ Module process
                         Exit For
                     End If
                 Next
+                If Point_To_Be_Corrected = i0 Then
+                    For j0 As Integer = i0 - 1 To 0 Step -1
+                        If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 3 Then
+                            Last_Long_Point = j0
+                            If Point_To_Be_Corrected <> i0 Then Exit For
+                            Point_To_Be_Corrected = j0
+                        End If
+                    Next
+                ElseIf Last_Long_Point > i0 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 11) = 2 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 11) = 4 Then
+                    Last_Long_Point = Point_To_Be_Corrected
+                    For j0 As Integer = Last_Long_Point + 1 To Number_of_kilometraj_and_intervals - 1
+                        If Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 1 Or Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(j0, 11) = 3 Then
+                            Point_To_Be_Corrected = j0
+                            Exit For
+                        End If
+                    Next
+                End If
                 Dim DX, DL, Lc As Double
                 DX = Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Point_To_Be_Corrected, 0) - Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted(Last_Long_Point, 0)
 

@@ -19,6 +19,12 @@ Public Class AnalysisTests
         Assert.Equal({1000.0, 1025, 1040, 1050, 1060, 1070, 1075, 1100},
                      Enumerable.Range(0, process.Number_of_kilometraj_and_intervals).Select(Function(i) process.Process_Result(i, 0)))
         Assert.True(Main.DisplayToolStripMenuItem.Enabled And Main.ExportToolStripMenuItem.Enabled)
+
+        ' No multiple of 200 lies above 1000 and within the data: no station is added.
+        RunAnalysis("200")
+
+        Assert.Equal({1000.0, 1040, 1060, 1070, 1100},
+                     Enumerable.Range(0, process.Number_of_kilometraj_and_intervals).Select(Function(i) process.Process_Result(i, 0)))
     End Sub
 
     <Fact>
@@ -69,6 +75,25 @@ Public Class AnalysisTests
         Assert.Equal({510, 1040, 102.3333}, Row(process.Process_Result, 3, 12, 13, 14))
         Assert.Equal({520, 1040, 102.6667}, Row(process.Process_Result, 4, 12, 13, 14))
         Assert.Equal({530, 1035, 102.75}, Row(process.Process_Result, 6, 12, 13, 14))
+    End Sub
+
+    <Fact>
+    Public Sub Ends_HoldTheNearestCrossSectionAndExtendTheNearestProfileSegment()
+        ' One cross section, at 1060: every row from 1000 to 1100 takes its columns.
+        LoadData(cross:="1060,2,1,2,4,-3,-1,4,2,1,2" & vbCrLf)
+        RunAnalysis("25")
+
+        Assert.Equal({2, 1, 2, 4, -3, -1, 4, 2, 1, 2}, Row(process.Process_Result, 0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10))
+        Assert.Equal({2, 1, 2, 4, -3, -1, 4, 2, 1, 2}, Row(process.Process_Result, 7, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10))
+
+        ' Cross sections at 980 and 1120, beyond the profile: 980 lies 20 m back along the first
+        ' segment (north, rising 2 m in 40), 1120 50 m on from 1070 along the last (south, falling
+        ' 1.5 m in 30).
+        LoadData(cross:="980,2,1,1.5,3.5,-2,-2,3.5,1.5,1,2" & vbCrLf & "1120,3,1,1.5,3.5,-2,-2,3.5,1.5,1,3" & vbCrLf)
+        RunAnalysis("25")
+
+        Assert.Equal({980, 500, 980, 99}, Row(process.Process_Result, 0, 0, 12, 13, 14))
+        Assert.Equal({1120, 530, 990, 100.5}, Row(process.Process_Result, 8, 0, 12, 13, 14))
     End Sub
 
     <Fact>

@@ -76,6 +76,26 @@ Public Class DisplayTests
         WheelAndDrag(ProfileView, ProfileView.PictureBox1, Function() {DrawProfile.zoomProfile, DrawProfile.PanXProfile, DrawProfile.PanYProfile})
     End Sub
 
+    Private Shared Function RowsWith(image As Bitmap, colour As Color) As Integer()
+        Return Enumerable.Range(0, image.Height).Where(Function(y) Enumerable.Range(0, image.Width).Any(Function(x) image.GetPixel(x, y).ToArgb() = colour.ToArgb())).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Profile_FitsEveryLevelAboutTheMiddle()
+        ' Highest on the axis at 1050; lowest on the right edge at 1100, whose cross slope is -10 %.
+        Dim Main As MainForm = LoadData("1000,500,1000,101" & vbCrLf & "1050,500,1050,103" & vbCrLf & "1100,500,1100,100" & vbCrLf,
+                                        "1000,2,1,1.5,3.5,-2,-10,3.5,1.5,1,2" & vbCrLf & "1100,2,1,1.5,3.5,-2,-10,3.5,1.5,1,2" & vbCrLf)
+        RunAnalysis("50")
+        Dim ProfileView As ProfileForm = Open(Of ProfileForm)(Main.ProfileToolStripMenuItem)
+        ProfileView.CheckBox1.Checked = True
+
+        ' The top of the axis lies as far above the middle of the box (moved by the pan) as the
+        ' bottom of the right edge lies below it.
+        Dim Image As Bitmap = Shot(ProfileView.PictureBox1)
+        Dim Sum As Integer = RowsWith(Image, DrawProfile.PenAxProfile.Color).First() + RowsWith(Image, DrawProfile.PenRightProfile.Color).Last()
+        Assert.InRange(Sum - 2 * DrawProfile.PanYProfile, Image.Height - 2, Image.Height + 2)
+    End Sub
+
     <Fact>
     Public Sub CrossSections_ListEveryStationAndDrawTheOneClicked()
         Dim Results As ResultForm = Open(Of ResultForm)(Analyse().CrossSectionToolStripMenuItem1)

@@ -26,6 +26,13 @@ Public Class MainFormTests
         Assert.Equal(1070.0, Load.Long_stxyz(2, 0))
         Assert.Equal(101.5, Load.Long_stxyz(3, 3))
         Assert.Equal(1040.0, Main.DataGridView1.Rows(1).Cells(2).Value)
+
+        ' A file whose lines end with LF alone.
+        Pick(DataFile(ProfileText.Replace(vbCr, "")), AddressOf Load.load_longsection)
+
+        Assert.True(Load.LongProfileLoadState)
+        Assert.Equal(4, Main.DataGridView1.Rows.Count)
+        Assert.Equal(101.5, Load.Long_stxyz(3, 3))
     End Sub
 
     <Fact>
@@ -50,6 +57,13 @@ Public Class MainFormTests
         Assert.Equal(-3.0, Load.CrossData(1, 5))
         Assert.Equal(3.0, Main.DataGridView2.Rows(2).Cells(10).Value)
         Assert.True(Main.AnalyzeToolStripMenuItem.Enabled And Main.ColorToolStripMenuItem.Enabled)
+
+        ' A file whose lines end with LF alone.
+        Pick(DataFile(CrossText.Replace(vbCr, "")), AddressOf Main.CrossSectionToolStripMenuItem.PerformClick)
+
+        Assert.True(Load.CrossSectionsLoadState)
+        Assert.Equal(3, Main.DataGridView2.Rows.Count)
+        Assert.Equal(3.0, Load.CrossData(2, 10))
     End Sub
 
     <Fact>

@@ -137,11 +137,11 @@ Friend Module Ui
     ''' <summary>
     ''' Loads the profile, as Data > Profile does once the licence passes, and the cross sections.
     ''' </summary>
-    Friend Function LoadData() As MainForm
+    Friend Function LoadData(Optional profile As String = ProfileText, Optional cross As String = CrossText) As MainForm
         Dim Main As MainForm = StartMain()
-        Pick(DataFile(ProfileText), AddressOf Load.load_longsection)
+        Pick(DataFile(profile), AddressOf Load.load_longsection)
         Main.CrossSectionToolStripMenuItem.Enabled = Load.LongProfileLoadState
-        Pick(DataFile(CrossText), AddressOf Main.CrossSectionToolStripMenuItem.PerformClick)
+        Pick(DataFile(cross), AddressOf Main.CrossSectionToolStripMenuItem.PerformClick)
         Return Main
     End Function
 
