@@ -44,61 +44,59 @@ Module Draw
         Dim y0 As Single = MainForm.PictureBox1.Height / 2
 
         'Find The Bounds Of The XY Values
-        Dim xmax As Double = CrossData(0, 1)
-        ' Every loop keeps the larger value, so xmin, ymin and zmin hold maxima as well. The
-        ' maxima are taken over all rows, so the scale does not change when a different station is
-        ' selected.
-        Dim xmin As Double = CrossData(0, 3)
-        Dim ymax As Double = CrossData(0, 4)
-        Dim ymin As Double = CrossData(0, 7)
-        Dim zmax As Double = CrossData(0, 8)
-        Dim zmin As Double = CrossData(0, 10)
+        Dim maxLH As Double = CrossData(0, 1)
+        ' The maxima are taken over all rows, so the scale does not change when a different station
+        ' is selected.
+        Dim maxBL As Double = CrossData(0, 3)
+        Dim maxAB As Double = CrossData(0, 4)
+        Dim maxAC As Double = CrossData(0, 7)
+        Dim maxCR As Double = CrossData(0, 8)
+        Dim maxRH As Double = CrossData(0, 10)
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 1) > xmax Then xmax = CrossData(i, 1)
+            If CrossData(i, 1) > maxLH Then maxLH = CrossData(i, 1)
 
         Next
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 3) > xmin Then xmin = CrossData(i, 3)
+            If CrossData(i, 3) > maxBL Then maxBL = CrossData(i, 3)
 
         Next
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 4) > ymax Then ymax = CrossData(i, 4)
+            If CrossData(i, 4) > maxAB Then maxAB = CrossData(i, 4)
 
         Next
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 7) > ymin Then ymin = CrossData(i, 7)
+            If CrossData(i, 7) > maxAC Then maxAC = CrossData(i, 7)
 
         Next
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 8) > zmax Then zmax = CrossData(i, 8)
+            If CrossData(i, 8) > maxCR Then maxCR = CrossData(i, 8)
 
         Next
 
         For i As Integer = 1 To NumberOfCrossSection - 1
 
-            If CrossData(i, 10) > zmin Then zmin = CrossData(i, 10)
+            If CrossData(i, 10) > maxRH Then maxRH = CrossData(i, 10)
 
         Next
 
-        ' maxY is the widest right side (AC + CR + outer run) and maxX the widest left side. Each
-        ' term may come from a different row, so a sum can exceed any single station's width.
-        Dim maxY As Double = ymin + zmax + zmin
+        ' Each term may come from a different row, so a sum can exceed any single station's width.
+        Dim maxRight As Double = maxAC + maxCR + maxRH
 
-        Dim maxX As Double = xmax + xmin + ymax
+        Dim maxLeft As Double = maxLH + maxBL + maxAB
 
         Dim maxEnd As Double
 
-        If maxY >= maxX Then maxEnd = maxY Else maxEnd = maxX
+        If maxRight >= maxLeft Then maxEnd = maxRight Else maxEnd = maxLeft
 
         'Get The Drawing Scale Factor
 
@@ -230,57 +228,57 @@ Module Draw
         Dim y0 As Single = ResultForm.PictureBox1.Height / 2
 
         'Find The Bounds Of The XY Values
-        Dim xmax As Double = Process_Result(0, 1)
-        Dim xmin As Double = Process_Result(0, 3)
-        Dim ymax As Double = Process_Result(0, 4)
-        Dim ymin As Double = Process_Result(0, 7)
-        Dim zmax As Double = Process_Result(0, 8)
-        Dim zmin As Double = Process_Result(0, 10)
+        Dim maxLH As Double = Process_Result(0, 1)
+        Dim maxBL As Double = Process_Result(0, 3)
+        Dim maxAB As Double = Process_Result(0, 4)
+        Dim maxAC As Double = Process_Result(0, 7)
+        Dim maxCR As Double = Process_Result(0, 8)
+        Dim maxRH As Double = Process_Result(0, 10)
 
         ' All six loops keep maxima, as in the input view, so the scale is fixed across stations.
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 1) > xmax Then xmax = Process_Result(i, 1)
+            If Process_Result(i, 1) > maxLH Then maxLH = Process_Result(i, 1)
 
         Next
 
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 3) > xmin Then xmin = Process_Result(i, 3)
+            If Process_Result(i, 3) > maxBL Then maxBL = Process_Result(i, 3)
 
         Next
 
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 4) > ymax Then ymax = Process_Result(i, 4)
+            If Process_Result(i, 4) > maxAB Then maxAB = Process_Result(i, 4)
 
         Next
 
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 7) > ymin Then ymin = Process_Result(i, 7)
+            If Process_Result(i, 7) > maxAC Then maxAC = Process_Result(i, 7)
 
         Next
 
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 8) > zmax Then zmax = Process_Result(i, 8)
+            If Process_Result(i, 8) > maxCR Then maxCR = Process_Result(i, 8)
 
         Next
 
         For i As Integer = 1 To Number_of_kilometraj_and_intervals - 1
 
-            If Process_Result(i, 10) > zmin Then zmin = Process_Result(i, 10)
+            If Process_Result(i, 10) > maxRH Then maxRH = Process_Result(i, 10)
 
         Next
 
-        Dim maxY As Double = ymin + zmax + zmin
+        Dim maxRight As Double = maxAC + maxCR + maxRH
 
-        Dim maxX As Double = xmax + xmin + ymax
+        Dim maxLeft As Double = maxLH + maxBL + maxAB
 
         Dim maxEnd As Double
 
-        If maxY >= maxX Then maxEnd = maxY Else maxEnd = maxX
+        If maxRight >= maxLeft Then maxEnd = maxRight Else maxEnd = maxLeft
 
         'Get The Drawing Scale Factor
 
