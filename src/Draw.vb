@@ -172,42 +172,42 @@ Module Draw
         ' Labels sit at the midpoint between A and the outer point L or R. They are stacked by
         ' fixed pixel offsets (-40, +30, +60, +90) that do not depend on scale. Format "f" gives
         ' fixed-point with the current culture's default decimal count.
-        gr.DrawString(Format((CrossData(SelectedCrossStation, 5)), "f").ToString() + " %",
+        gr.DrawString(Format(CrossData(SelectedCrossStation, 5), "f") + " %",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2CrossSectionBrush,
                                                                 (x0 + xBL) / 2, (y0 + yBL) / 2 - 40)
-        gr.DrawString("AB = " + Format((CrossData(SelectedCrossStation, 4)), "f").ToString() + " m",
+        gr.DrawString("AB = " + Format(CrossData(SelectedCrossStation, 4), "f") + " m",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2CrossSectionBrush,
                                                                 (x0 + xBL) / 2, (y0 + yBL) / 2 + 30)
-        gr.DrawString("BL = " + Format((CrossData(SelectedCrossStation, 3)), "f").ToString() + " m",
+        gr.DrawString("BL = " + Format(CrossData(SelectedCrossStation, 3), "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2CrossSectionBrush,
                                                                (x0 + xBL) / 2, (y0 + yBL) / 2 + 60)
 
         ' Total left width from the axis, for example 3.5 + 2.0 = 5.50 m.
         Dim AL As Double = CrossData(SelectedCrossStation, 4) + CrossData(SelectedCrossStation, 3)
-        gr.DrawString("AL = " + Format((AL), "f").ToString() + " m",
+        gr.DrawString("AL = " + Format(AL, "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2CrossSectionBrush,
                                                                (x0 + xBL) / 2, (y0 + yBL) / 2 + 90)
 
-        gr.DrawString(Format((CrossData(SelectedCrossStation, 6)), "f").ToString() + " %",
+        gr.DrawString(Format(CrossData(SelectedCrossStation, 6), "f") + " %",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2CrossSectionBrush,
                                                                 (x0 + xCR) / 2, (y0 + yCR) / 2 - 40)
-        gr.DrawString("AC = " + Format((CrossData(SelectedCrossStation, 7)), "f").ToString() + " m",
+        gr.DrawString("AC = " + Format(CrossData(SelectedCrossStation, 7), "f") + " m",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2CrossSectionBrush,
                                                                 (x0 + xCR) / 2, (y0 + yCR) / 2 + 30)
-        gr.DrawString("CR = " + Format((CrossData(SelectedCrossStation, 8)), "f").ToString() + " m",
+        gr.DrawString("CR = " + Format(CrossData(SelectedCrossStation, 8), "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2CrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 60)
 
         ' Total right width from the axis, AC + CR.
         Dim AR As Double = CrossData(SelectedCrossStation, 7) + CrossData(SelectedCrossStation, 8)
-        gr.DrawString("AR = " + Format((AR), "f").ToString() + " m",
+        gr.DrawString("AR = " + Format(AR, "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2CrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 90)
@@ -342,42 +342,42 @@ Module Draw
         Dim yRL2 As Single = yCR + (Process_Result(SelectedCrossStation, 9) * scale2)
         gr.DrawLine(PenShibResultCrossSection, xCR, yCR, xRL2, yRL2)
 
-        gr.DrawString(Format((Process_Result(SelectedCrossStation, 5)), "f").ToString() + " %",
+        gr.DrawString(Format(Process_Result(SelectedCrossStation, 5), "f") + " %",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2ResultCrossSectionBrush,
                                                                 (x0 + xBL) / 2, (y0 + yBL) / 2 - 40)
-        gr.DrawString("AB = " + Format((Process_Result(SelectedCrossStation, 4)), "f").ToString() + " m",
+        gr.DrawString("AB = " + Format(Process_Result(SelectedCrossStation, 4), "f") + " m",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2ResultCrossSectionBrush,
                                                                 (x0 + xBL) / 2, (y0 + yBL) / 2 + 30)
-        gr.DrawString("BL = " + Format((Process_Result(SelectedCrossStation, 3)), "f").ToString() + " m",
+        gr.DrawString("BL = " + Format(Process_Result(SelectedCrossStation, 3), "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2ResultCrossSectionBrush,
                                                                (x0 + xBL) / 2, (y0 + yBL) / 2 + 60)
 
         ' Total left width, AB + BL.
         Dim AL As Double = Process_Result(SelectedCrossStation, 4) + Process_Result(SelectedCrossStation, 3)
-        gr.DrawString("AL = " + Format((AL), "f").ToString() + " m",
+        gr.DrawString("AL = " + Format(AL, "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2ResultCrossSectionBrush,
                                                                (x0 + xBL) / 2, (y0 + yBL) / 2 + 90)
 
-        gr.DrawString(Format((Process_Result(SelectedCrossStation, 6)), "f").ToString() + " %",
+        gr.DrawString(Format(Process_Result(SelectedCrossStation, 6), "f") + " %",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2ResultCrossSectionBrush,
                                                                 (x0 + xCR) / 2, (y0 + yCR) / 2 - 40)
-        gr.DrawString("AC = " + Format((Process_Result(SelectedCrossStation, 7)), "f").ToString() + " m",
+        gr.DrawString("AC = " + Format(Process_Result(SelectedCrossStation, 7), "f") + " m",
                                                                 New Font("Microsoft Sans Serif", 9),
                                                                 Text2ResultCrossSectionBrush,
                                                                 (x0 + xCR) / 2, (y0 + yCR) / 2 + 30)
-        gr.DrawString("CR = " + Format((Process_Result(SelectedCrossStation, 8)), "f").ToString() + " m",
+        gr.DrawString("CR = " + Format(Process_Result(SelectedCrossStation, 8), "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2ResultCrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 60)
 
         ' Total right width, AC + CR.
         Dim AR As Double = Process_Result(SelectedCrossStation, 7) + Process_Result(SelectedCrossStation, 8)
-        gr.DrawString("AR = " + Format((AR), "f").ToString() + " m",
+        gr.DrawString("AR = " + Format(AR, "f") + " m",
                                                                New Font("Microsoft Sans Serif", 9),
                                                                Text2ResultCrossSectionBrush,
                                                                (x0 + xCR) / 2, (y0 + yCR) / 2 + 90)

@@ -101,7 +101,7 @@ Module DrawProfile
 
             g.DrawLine(PenGridProfile, Pointpro(i, 0), Pointpro(i, 4), Pointpro(i, 0), Pointpro(i, 2)) 'Mesh Top 
 
-            If ProfileForm.CheckBox3.Checked Then g.DrawString(Format(Process.Station_Coordinate(i, 9), "f").ToString & vbNewLine & "St= " & Process.Station_Coordinate(i, 0).ToString, New Font("Microsoft Sans Serif", 9), ElevationTextProfileBrush, Pointpro(i, 0), Pointpro(i, 2))
+            If ProfileForm.CheckBox3.Checked Then g.DrawString(Format(Process.Station_Coordinate(i, 9), "f") & vbNewLine & "St= " & Process.Station_Coordinate(i, 0).ToString, New Font("Microsoft Sans Serif", 9), ElevationTextProfileBrush, Pointpro(i, 0), Pointpro(i, 2))
 
             g.DrawString(Process.Station_Coordinate(i, 0).ToString, New Font("Microsoft Sans Serif", 8), StationTextProfileBrush, Pointpro(i, 0), Pointpro(i, 4))
 
@@ -109,7 +109,7 @@ Module DrawProfile
 
         g.DrawLine(PenGridProfile, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 4), Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 2)) 'Mesh Top 
 
-        If ProfileForm.CheckBox3.Checked Then g.DrawString(Format(Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 9), "f").ToString & vbNewLine & "St= " & Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 0).ToString, New Font("Microsoft Sans Serif", 9), ElevationTextProfileBrush, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 2))
+        If ProfileForm.CheckBox3.Checked Then g.DrawString(Format(Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 9), "f") & vbNewLine & "St= " & Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 0).ToString, New Font("Microsoft Sans Serif", 9), ElevationTextProfileBrush, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 2))
         g.DrawString(Process.Station_Coordinate(Number_of_kilometraj_and_intervals - 1, 0).ToString, New Font("Microsoft Sans Serif", 8), StationTextProfileBrush, Pointpro(Number_of_kilometraj_and_intervals - 1, 0), Pointpro(Number_of_kilometraj_and_intervals - 1, 4))
         g.Dispose()
     End Sub
