@@ -81,7 +81,7 @@ Public Class SetOutForm
 
     Private Sub DXYZToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DXYZToolStripMenuItem.Click
         '========== Save Data to new file ========
-        Dim Direction As String
+        Dim FilePath As String
         Dim max_count As Integer
 
         ' For a positive datum neither branch runs, so max_count stays 0 and only the header is
@@ -94,23 +94,23 @@ Public Class SetOutForm
 
         ' Any result other than Cancel goes ahead with the write. Cancel leaves no file.
         If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
-            Direction = SaveFileDialog1.FileName
+            FilePath = SaveFileDialog1.FileName
             Dim i As Integer = 0
 
             If Export.datum = 0 Then
                 ' Only the construct layout records the concrete height. Both headers end with a
                 ' blank line before the points start.
-                My.Computer.FileSystem.WriteAllText(Direction, "Datum = " & Export.datum.ToString & vbCrLf _
+                My.Computer.FileSystem.WriteAllText(FilePath, "Datum = " & Export.datum.ToString & vbCrLf _
                                                                & "========================================================" & vbCrLf _
                                                                & "Concrete Height = " & Export.Z_Megr.ToString & vbCrLf _
                                                                & "========================================================" & vbCrLf _
                                                                & "Description ,   X   ,   Y   ,   Z  " & vbCrLf & vbCrLf, False)
             Else
-                My.Computer.FileSystem.WriteAllText(Direction, "Datum = " & Export.datum.ToString & vbCrLf _
+                My.Computer.FileSystem.WriteAllText(FilePath, "Datum = " & Export.datum.ToString & vbCrLf _
                                                                & "========================================================" & vbCrLf _
                                                                & "Description ,   X   ,   Y   ,   Z  " & vbCrLf & vbCrLf, False)
             End If
-            Dim Point_No As String
+            Dim Description As String
             Dim X_Point As String
             Dim Y_Point As String
             Dim Z_Point As String
@@ -119,7 +119,7 @@ Public Class SetOutForm
             For i = 0 To max_count - 1
                 ' The file takes the grid's cell text, so the exported coordinates are the values
                 ' rounded to 3 decimals, not the raw Point_Coord values.
-                Point_No = DataGridView1.Rows(i).Cells(0).Value.ToString
+                Description = DataGridView1.Rows(i).Cells(0).Value.ToString
                 X_Point = DataGridView1.Rows(i).Cells(1).Value.ToString
                 Y_Point = DataGridView1.Rows(i).Cells(2).Value.ToString
                 Z_Point = DataGridView1.Rows(i).Cells(3).Value.ToString
@@ -127,7 +127,7 @@ Public Class SetOutForm
                 ' Each row is appended by reopening the file. The header write above, with append
                 ' set to False, must come first so an existing file is overwritten rather than
                 ' extended.
-                My.Computer.FileSystem.WriteAllText(Direction, Point_No & " , " & X_Point & " , " & Y_Point & " , " & Z_Point & vbCrLf, True)
+                My.Computer.FileSystem.WriteAllText(FilePath, Description & " , " & X_Point & " , " & Y_Point & " , " & Z_Point & vbCrLf, True)
 
             Next
         End If
@@ -139,7 +139,7 @@ Public Class SetOutForm
     ''' </summary>
     Private Sub NXYZDToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NXYZDToolStripMenuItem.Click
         '========== Save Data to new file ========
-        Dim Direction As String
+        Dim FilePath As String
         Dim max_count As Integer
 
         If Export.datum = 0 Then
@@ -150,17 +150,17 @@ Public Class SetOutForm
 
 
         If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
-            Direction = SaveFileDialog1.FileName
+            FilePath = SaveFileDialog1.FileName
             Dim i As Integer = 0
 
             If Export.datum = 0 Then
-                My.Computer.FileSystem.WriteAllText(Direction, "Datum = " & Export.datum.ToString & vbCrLf _
+                My.Computer.FileSystem.WriteAllText(FilePath, "Datum = " & Export.datum.ToString & vbCrLf _
                                                                & "========================================================" & vbCrLf _
                                                                & "Concrete Height = " & Export.Z_Megr.ToString & vbCrLf _
                                                                & "========================================================" & vbCrLf _
                                                                & "Point Number ,   X   ,   Y   ,   Z   , Description" & vbCrLf & vbCrLf, False)
             Else
-                My.Computer.FileSystem.WriteAllText(Direction, "Datum = " & Export.datum.ToString & vbCrLf _
+                My.Computer.FileSystem.WriteAllText(FilePath, "Datum = " & Export.datum.ToString & vbCrLf _
                                                               & "========================================================" & vbCrLf _
                                                               & "Point Number ,   X   ,   Y   ,   Z   , Description" & vbCrLf & vbCrLf, False)
             End If
@@ -170,15 +170,15 @@ Public Class SetOutForm
             Dim Z_Point As String
             Dim Description As String
             For i = 0 To max_count - 1
-                Point_No = DataGridView1.Rows(i).Cells(0).Value.ToString
+                Description = DataGridView1.Rows(i).Cells(0).Value.ToString
                 X_Point = DataGridView1.Rows(i).Cells(1).Value.ToString
                 Y_Point = DataGridView1.Rows(i).Cells(2).Value.ToString
                 Z_Point = DataGridView1.Rows(i).Cells(3).Value.ToString
                 ' Point numbers start at 1 and follow grid order, so they restart at 1 in every
                 ' file saved.
-                Description = i + 1
+                Point_No = i + 1
 
-                My.Computer.FileSystem.WriteAllText(Direction, Description & " , " & X_Point & " , " & Y_Point & " , " & Z_Point & " , " & Point_No & vbCrLf, True)
+                My.Computer.FileSystem.WriteAllText(FilePath, Point_No & " , " & X_Point & " , " & Y_Point & " , " & Z_Point & " , " & Description & vbCrLf, True)
 
             Next
         End If
