@@ -1,7 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.IO
-Imports System.Math
-
 Public Class MainForm
 
     Private Sub DataGridView2_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView2.RowHeaderMouseClick

@@ -1,6 +1,6 @@
 Public Class ResultForm
     '================================================================================================
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ResultForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' These sizes replace the designer layout, and the positions below use them, so they must
         ' be set first.
