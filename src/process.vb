@@ -72,50 +72,52 @@ Module process
 
         ' Finding the Common Values in Long and cross, if they have same ground level then the cross value would not replace the Longitudinal value 
         Dim Same(Load.NumberOfCrossSection - 1) As Integer
-        ' X is read only when Same(i) was set in the same pass of i, so it never carries over from
-        ' an earlier cross row. Y starts at the last longitudinal row, so the first appended cross
-        ' row lands at index NumberOfLongPoint and the appended rows stay contiguous.
-        Dim X As Integer = 0
-        Dim Y As Integer = Load.NumberOfLongPoint - 1
+        ' Matched_Row is read only when Same(i) was set in the same pass of i, so it never carries
+        ' over from an earlier cross row. Appended_Row starts at the last longitudinal row, so the
+        ' first appended cross row lands at index NumberOfLongPoint and the appended rows stay
+        ' contiguous.
+        Dim Matched_Row As Integer = 0
+        Dim Appended_Row As Integer = Load.NumberOfLongPoint - 1
         For i As Integer = 0 To Load.NumberOfCrossSection - 1
             For j As Integer = 0 To Load.NumberOfLongPoint - 1
                 ' This is an exact Double equality on chainage. If several longitudinal rows share
-                ' the chainage, X ends at the last of them. A matched cross row fills columns 1-10
-                ' of that longitudinal row and leaves its X, Y, Z in columns 12-14 untouched.
+                ' the chainage, Matched_Row ends at the last of them. A matched cross row fills
+                ' columns 1-10 of that longitudinal row and leaves its X, Y, Z in columns 12-14
+                ' untouched.
                 If Load.CrossData(i, 0) = Long_Cross(j, 0) Then
                     Same(i) = 3
-                    X = j
+                    Matched_Row = j
                 End If
             Next
 
             If Same(i) = 3 Then
-                Long_Cross(X, 1) = Load.CrossData(i, 1)                              ' Existing Longitudinal Profile shotpoint number (0, 1 , 2 ,3 ... number)
-                Long_Cross(X, 2) = Load.CrossData(i, 2)                              ' Existing Longitudinal profile - Chainage (KM)
-                Long_Cross(X, 3) = Load.CrossData(i, 3)                              ' Existing Longitudinal Profile  X = Copy from CAD 
-                Long_Cross(X, 4) = Load.CrossData(i, 4)                              ' Existing Longitudinal Profile  Y = Copy from CAD
-                Long_Cross(X, 5) = Load.CrossData(i, 5)                              ' Existing Ground Level = Copy from CAD
-                Long_Cross(X, 6) = Load.CrossData(i, 6)                              ' Chainage Interval = blank
-                Long_Cross(X, 7) = Load.CrossData(i, 7)                              ' Existing Cross Profile Chainage (KM) =
-                Long_Cross(X, 8) = Load.CrossData(i, 8)                              ' Existing Cross Profile shot point number =
-                Long_Cross(X, 9) = Load.CrossData(i, 9)                              ' Existing Cross Profile X
-                Long_Cross(X, 10) = Load.CrossData(i, 10)                             ' Existing Cross Profile Y
-                Long_Cross(X, 11) = 3                                               ' Get a Number in 11th column "3" if two points have same coordinates
+                Long_Cross(Matched_Row, 1) = Load.CrossData(i, 1)                              ' Existing Longitudinal Profile shotpoint number (0, 1 , 2 ,3 ... number)
+                Long_Cross(Matched_Row, 2) = Load.CrossData(i, 2)                              ' Existing Longitudinal profile - Chainage (KM)
+                Long_Cross(Matched_Row, 3) = Load.CrossData(i, 3)                              ' Existing Longitudinal Profile  X = Copy from CAD 
+                Long_Cross(Matched_Row, 4) = Load.CrossData(i, 4)                              ' Existing Longitudinal Profile  Y = Copy from CAD
+                Long_Cross(Matched_Row, 5) = Load.CrossData(i, 5)                              ' Existing Ground Level = Copy from CAD
+                Long_Cross(Matched_Row, 6) = Load.CrossData(i, 6)                              ' Chainage Interval = blank
+                Long_Cross(Matched_Row, 7) = Load.CrossData(i, 7)                              ' Existing Cross Profile Chainage (KM) =
+                Long_Cross(Matched_Row, 8) = Load.CrossData(i, 8)                              ' Existing Cross Profile shot point number =
+                Long_Cross(Matched_Row, 9) = Load.CrossData(i, 9)                              ' Existing Cross Profile X
+                Long_Cross(Matched_Row, 10) = Load.CrossData(i, 10)                             ' Existing Cross Profile Y
+                Long_Cross(Matched_Row, 11) = 3                                               ' Get a Number in 11th column "3" if two points have same coordinates
                 SameCounter = SameCounter + 1
             Else
                 NonSameCounter = NonSameCounter + 1
-                Y = Y + 1  ' Counting the Rows in the Cross data - in Array "Long_Cross" we would insert the cross here after last row of longitudinal 
-                Long_Cross(Y, 0) = Load.CrossData(i, 0)      ' Chainage ( in meters) = 0 , Array is Dimmed 
-                Long_Cross(Y, 1) = Load.CrossData(i, 1)      ' Existing Longitudinal Profile shotpoint number (0, 1 , 2 ,3 ... number)
-                Long_Cross(Y, 2) = Load.CrossData(i, 2)      ' Existing Longitudinal profile - Chainage (KM)
-                Long_Cross(Y, 3) = Load.CrossData(i, 3)      ' Existing Longitudinal Profile  X = Copy from CAD 
-                Long_Cross(Y, 4) = Load.CrossData(i, 4)      ' Existing Longitudinal Profile  Y = Copy from CAD
-                Long_Cross(Y, 5) = Load.CrossData(i, 5)      ' Existing Ground Level = Copy from CAD
-                Long_Cross(Y, 6) = Load.CrossData(i, 6)      ' Chainage Interval = blank
-                Long_Cross(Y, 7) = Load.CrossData(i, 7)      ' Existing Cross Profile Chainage (KM) =
-                Long_Cross(Y, 8) = Load.CrossData(i, 8)      ' Existing Cross Profile shot point number =
-                Long_Cross(Y, 9) = Load.CrossData(i, 9)      ' Existing Cross Profile X
-                Long_Cross(Y, 10) = Load.CrossData(i, 10)    ' Existing Cross Profile Y
-                Long_Cross(Y, 11) = 2                        ' Get a Number in 11th column "2" if two points have non same coordinates
+                Appended_Row = Appended_Row + 1  ' Counting the Rows in the Cross data - in Array "Long_Cross" we would insert the cross here after last row of longitudinal 
+                Long_Cross(Appended_Row, 0) = Load.CrossData(i, 0)      ' Chainage ( in meters) = 0 , Array is Dimmed 
+                Long_Cross(Appended_Row, 1) = Load.CrossData(i, 1)      ' Existing Longitudinal Profile shotpoint number (0, 1 , 2 ,3 ... number)
+                Long_Cross(Appended_Row, 2) = Load.CrossData(i, 2)      ' Existing Longitudinal profile - Chainage (KM)
+                Long_Cross(Appended_Row, 3) = Load.CrossData(i, 3)      ' Existing Longitudinal Profile  X = Copy from CAD 
+                Long_Cross(Appended_Row, 4) = Load.CrossData(i, 4)      ' Existing Longitudinal Profile  Y = Copy from CAD
+                Long_Cross(Appended_Row, 5) = Load.CrossData(i, 5)      ' Existing Ground Level = Copy from CAD
+                Long_Cross(Appended_Row, 6) = Load.CrossData(i, 6)      ' Chainage Interval = blank
+                Long_Cross(Appended_Row, 7) = Load.CrossData(i, 7)      ' Existing Cross Profile Chainage (KM) =
+                Long_Cross(Appended_Row, 8) = Load.CrossData(i, 8)      ' Existing Cross Profile shot point number =
+                Long_Cross(Appended_Row, 9) = Load.CrossData(i, 9)      ' Existing Cross Profile X
+                Long_Cross(Appended_Row, 10) = Load.CrossData(i, 10)    ' Existing Cross Profile Y
+                Long_Cross(Appended_Row, 11) = 2                        ' Get a Number in 11th column "2" if two points have non same coordinates
             End If
         Next
 
@@ -236,8 +238,8 @@ Module process
         Next
 
         NonSameCounter2 = 0
-        ' Y restarts at the last copied row, so stations are appended without gaps.
-        Y = HelperArray.Count - 1
+        ' Appended_Row restarts at the last copied row, so stations are appended without gaps.
+        Appended_Row = HelperArray.Count - 1
         Dim Common As Integer = 0
         For i0 As Integer = 0 To Count_of_intervals - 1
             Common = 0
@@ -252,11 +254,11 @@ Module process
             Next
             If Common = 0 Then
                 NonSameCounter2 = NonSameCounter2 + 1
-                Y = Y + 1  ' Counting the Rows in the Cross data - in Array "Long_Cross" we would insert the cross here after last row of longitudinal 
-                Long_Cross_Summary_Sorted_and_Intervals(Y, 0) = HelperArray2(i0)      ' Chainage ( in meters) = 0 , Array is Dimmed 
+                Appended_Row = Appended_Row + 1  ' Counting the Rows in the Cross data - in Array "Long_Cross" we would insert the cross here after last row of longitudinal 
+                Long_Cross_Summary_Sorted_and_Intervals(Appended_Row, 0) = HelperArray2(i0)      ' Chainage ( in meters) = 0 , Array is Dimmed 
                 ' A station row holds only chainage and flag. All other columns stay zero until
                 ' the interpolation passes fill them.
-                Long_Cross_Summary_Sorted_and_Intervals(Y, 11) = 4
+                Long_Cross_Summary_Sorted_and_Intervals(Appended_Row, 11) = 4
             End If
         Next
 
