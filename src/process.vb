@@ -1,5 +1,5 @@
 Module process
-    ' Module for computing property, it is controlled by form PROCESS.vb)
+    ' Computes every station; IntervalForm sets Interval and runs Process_Run.
     Public Long_Cross(,) As Double                                  ' Longitudinal and Cross Sections merged together in one matrix 
     Public Long_Cross_Summary(,) As Double                          ' Already Merged Long and Cross into 1 Array of Statio , Xc , Yc , Zc , X , Y , Z , 1 (Marks the Station from Longitudinal ), 0 - Other Longitduinal, 0, 0, 0, 0
     Public Long_Cross_Summary_Sorted(,) As Double                   ' Already Sorted 
@@ -15,12 +15,12 @@ Module process
     ''' Same 15 columns and row order as Long_Cross_Summary_Sorted_and_Intervals_Summary_sorted,
     ''' taken after both interpolation passes.
     ''' </summary>
-    Public Process_Result(,) As Double                              ' Resut_int
+    Public Process_Result(,) As Double
     ''' <summary>
     ''' Columns: 0 chainage; 1-3 outer and 4-6 inner point on the minus-π/2 side; 7-9 centreline;
     ''' 10-12 inner and 13-15 outer point on the plus-π/2 side.
     ''' </summary>
-    Public Station_Coordinate(,) As Double                          ' Result
+    Public Station_Coordinate(,) As Double
 
     ''' <summary>
     ''' SameCounter counts cross rows merged into a longitudinal row, NonSameCounter counts cross
