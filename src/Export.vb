@@ -84,7 +84,7 @@ Module Export
 
             Dim SurfaceRoad, SplayRoad As Double
 
-            Dim List1(Process.Number_of_kilometraj_and_intervals - 1) As Double
+            Dim Angle_Segment(Process.Number_of_kilometraj_and_intervals - 1) As Double
 
             For i As Integer = 0 To Process.Number_of_kilometraj_and_intervals - 2
 
@@ -97,26 +97,26 @@ Module Export
                 Dim YD2 As Double = Process.Process_Result(i + 1, 13) - Coordinates_Export(i, 8) 'Latitude of boundary Y
                 Dim Alpha1 As Double = Math.Atan(Math.Abs(XD2 / YD2))
                 If (XD2 >= 0) And (YD2 >= 0) Then
-                    List1(i) = Alpha1
+                    Angle_Segment(i) = Alpha1
                 ElseIf (XD2 >= 0) And (YD2 < 0) Then
-                    List1(i) = Math.PI - Alpha1 'value in radian
+                    Angle_Segment(i) = Math.PI - Alpha1 'value in radian
                 ElseIf (XD2 <= 0) And (YD2 <= 0) Then
-                    List1(i) = Math.PI + Alpha1 'value in radian
+                    Angle_Segment(i) = Math.PI + Alpha1 'value in radian
                 ElseIf (XD2 <= 0) And (YD2 > 0) Then
-                    List1(i) = 2 * Math.PI - Alpha1 'value in radian
+                    Angle_Segment(i) = 2 * Math.PI - Alpha1 'value in radian
                 End If
 
 
                 SurfaceRoad = Process.Process_Result(i, 1) / Process.Process_Result(i, 2) * Math.Abs(datum)
                 SplayRoad = Process.Process_Result(i, 10) / Process.Process_Result(i, 9) * Math.Abs(datum)
 
-                Coordinates_Export(i, 1) = Coordinates_Export(i, 7) + (Process.Process_Result(i, 4) + Process.Process_Result(i, 3) + SurfaceRoad) * Math.Sin(List1(i) - Math.PI / 2) 'CH_axis
-                Coordinates_Export(i, 2) = Coordinates_Export(i, 8) + (Process.Process_Result(i, 4) + Process.Process_Result(i, 3) + SurfaceRoad) * Math.Cos(List1(i) - Math.PI / 2) 'CH_axis
+                Coordinates_Export(i, 1) = Coordinates_Export(i, 7) + (Process.Process_Result(i, 4) + Process.Process_Result(i, 3) + SurfaceRoad) * Math.Sin(Angle_Segment(i) - Math.PI / 2) 'CH_axis
+                Coordinates_Export(i, 2) = Coordinates_Export(i, 8) + (Process.Process_Result(i, 4) + Process.Process_Result(i, 3) + SurfaceRoad) * Math.Cos(Angle_Segment(i) - Math.PI / 2) 'CH_axis
                 Coordinates_Export(i, 3) = Coordinates_Export(i, 9) + (Process.Process_Result(i, 4) + Process.Process_Result(i, 3) + SurfaceRoad) * Process.Process_Result(i, 5) * 0.01 'CH_axis
 
 
-                Coordinates_Export(i, 13) = Coordinates_Export(i, 7) + (Process.Process_Result(i, 7) + Process.Process_Result(i, 8) + SplayRoad) * Math.Sin(List1(i) + Math.PI / 2)
-                Coordinates_Export(i, 14) = Coordinates_Export(i, 8) + (Process.Process_Result(i, 7) + Process.Process_Result(i, 8) + SplayRoad) * Math.Cos(List1(i) + Math.PI / 2)
+                Coordinates_Export(i, 13) = Coordinates_Export(i, 7) + (Process.Process_Result(i, 7) + Process.Process_Result(i, 8) + SplayRoad) * Math.Sin(Angle_Segment(i) + Math.PI / 2)
+                Coordinates_Export(i, 14) = Coordinates_Export(i, 8) + (Process.Process_Result(i, 7) + Process.Process_Result(i, 8) + SplayRoad) * Math.Cos(Angle_Segment(i) + Math.PI / 2)
                 Coordinates_Export(i, 15) = Coordinates_Export(i, 9) + (Process.Process_Result(i, 7) + Process.Process_Result(i, 8) + SplayRoad) * Process.Process_Result(i, 6) * 0.01
 
             Next
@@ -128,12 +128,12 @@ Module Export
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 13) '_Megr_Sta 
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 9) = Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 14) + datum '_Megr_Sta 
 
-            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 1) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 7) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 4) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 3) + SurfaceRoad) * Math.Sin(List1(Process.Number_of_kilometraj_and_intervals - 2) - Math.PI / 2) 'CH_axis
-            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 2) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 4) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 3) + SurfaceRoad) * Math.Cos(List1(Process.Number_of_kilometraj_and_intervals - 2) - Math.PI / 2) 'CH_axis
+            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 1) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 7) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 4) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 3) + SurfaceRoad) * Math.Sin(Angle_Segment(Process.Number_of_kilometraj_and_intervals - 2) - Math.PI / 2) 'CH_axis
+            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 2) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 4) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 3) + SurfaceRoad) * Math.Cos(Angle_Segment(Process.Number_of_kilometraj_and_intervals - 2) - Math.PI / 2) 'CH_axis
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 3) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 9) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 4) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 3) + SurfaceRoad) * Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 5) * 0.01 'CH_axis
 
-            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 13) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 7) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 7) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 8) + SplayRoad) * Math.Sin(List1(Process.Number_of_kilometraj_and_intervals - 2) + Math.PI / 2)
-            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 14) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 7) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 8) + SplayRoad) * Math.Cos(List1(Process.Number_of_kilometraj_and_intervals - 2) + Math.PI / 2)
+            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 13) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 7) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 7) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 8) + SplayRoad) * Math.Sin(Angle_Segment(Process.Number_of_kilometraj_and_intervals - 2) + Math.PI / 2)
+            Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 14) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 8) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 7) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 8) + SplayRoad) * Math.Cos(Angle_Segment(Process.Number_of_kilometraj_and_intervals - 2) + Math.PI / 2)
             Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 15) = Coordinates_Export(Process.Number_of_kilometraj_and_intervals - 1, 9) + (Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 7) + Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 8) + SplayRoad) * Process.Process_Result(Process.Number_of_kilometraj_and_intervals - 1, 6) * 0.01
 
             ReDim Point_Coord(Process.Number_of_kilometraj_and_intervals * 3 - 1, 3)
